@@ -583,7 +583,7 @@ L0:
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
-        Application.Exit()
+        System.Windows.Forms.Application.Exit()
     End Sub
 
     Private Sub AddNewDeviceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
