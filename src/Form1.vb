@@ -231,7 +231,7 @@ Partial Public Class FormMain
                 If Me.isColoseTime Then
                     '遍历完强制通道后，还原定时器
                     Me.TimerReadTemperatrue.Enabled = True
-                    Me.isColoseTime = True
+                    Me.isColoseTime = False
                 End If
             End If
         End If

@@ -149,7 +149,7 @@ Partial Public Class FormMain
             '恢复开始读取状态
             If (isColoseTime) Then '关闭之后才能重新开始
                 TimerReadTemperatrue.Enabled = True
-                isColoseTime = True
+                isColoseTime = False
             End If
 
         End If

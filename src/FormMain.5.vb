@@ -140,14 +140,14 @@ L0:
             ' view row below.
             Index = Me.txtNO.Text
             selectDevice = Me.arrDevice(Index)
-            If Me.TimerReadTemperatrue.Enabled Then
-                Me.TimerReadTemperatrue.Enabled = False
-                isColoseTime = True
-            End If
             ' Equal limits are accepted. Only an upper limit below the lower one is refused.
             If Val(Me.txtUpper.Text) < Val(Me.txtLower.Text) Then
                 MessageBox.Show(indexHtValue(htShowText, "LimitError"))
                 Exit Sub
+            End If
+            If Me.TimerReadTemperatrue.Enabled Then
+                Me.TimerReadTemperatrue.Enabled = False
+                isColoseTime = True
             End If
 
             If (adapter.isPresent(selectDevice.DeviceAddress)) Then
@@ -185,7 +185,7 @@ L0:
             End If
             If isColoseTime Then
                 Me.TimerReadTemperatrue.Enabled = True
-                isColoseTime = True
+                isColoseTime = False
             End If
 
         Catch ex As Exception
