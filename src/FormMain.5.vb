@@ -158,8 +158,8 @@ L0:
 
                 ' In the 1-Wire container API, index 1 is the high alarm and index 0 the low
                 ' alarm.
-                owd_18B20.setTemperatureAlarm(1, Val(Me.txtUpper.Text), state)
-                owd_18B20.setTemperatureAlarm(0, Val(Me.txtLower.Text), state)
+                owd_18B20.setTemperatureAlarm(1, IIf(Unit_COrF, Val(Me.txtUpper.Text), TempFtoC(Val(Me.txtUpper.Text))), state)
+                owd_18B20.setTemperatureAlarm(0, IIf(Unit_COrF, Val(Me.txtLower.Text), TempFtoC(Val(Me.txtLower.Text))), state)
                 owd_18B20.writeDevice(state)
 
                 selectDevice.ClibrationTEMP = Me.txtCalibration.Text
