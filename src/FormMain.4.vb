@@ -182,8 +182,7 @@ Partial Public Class FormMain
             s = String.Empty
 
             savFile = saveFileDirectroy
-            ' The file name is fixed on the first save and kept across calls. A new directory only
-            ' takes effect when the file rotates.
+            ' The file name is fixed on the first save and kept across calls.
             If dataFileName = String.Empty Then
                 ' Time parts are not zero-padded, and each carries a Y, M, D, h, m or s suffix.
                 dataFileName = savFile & "\" & "USB9097_" & CStr(Date.Now.Year) & "Y" _
@@ -244,7 +243,7 @@ Partial Public Class FormMain
         End With
         folderDialog = Nothing
         txtSaveDirectory.Text = Dir
-        ' dataFileName is not reset, so rows keep going to the current file until it rotates.
+        dataFileName = String.Empty
         saveFileDirectroy = Dir
         My.Settings.RecordDirectroy = Dir
         My.Settings.Save()
