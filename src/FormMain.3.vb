@@ -507,9 +507,9 @@ Partial Public Class FormMain
     Public Sub AlarmWavAndExeFile()
         '播放声音文件
         If chbAlarmSound.Checked Then
-            ' The wave file name is taken relative to the program folder. A file that does not
-            ' exist is skipped without notice.
-            PlaySound(Application.StartupPath + "\" + txtAWaveFile.Text)
+            ' A wave file name is taken relative to the program folder, a full path as it is. A
+            ' file that does not exist is skipped without notice.
+            PlaySound(Path.Combine(System.Windows.Forms.Application.StartupPath, txtAWaveFile.Text))
         End If
         '运行可执行文件
         If chbAlarmExecuteApp.Checked Then
