@@ -699,11 +699,10 @@ L0:
         Dim devNickName() As String
         Dim Clib(3) As String
 
-        ' CChar keeps only the first character of CrLf, so entries are split on Cr, which matches
-        ' the Cr written after each entry below. Stopping at the upper bound minus one skips the
-        ' empty piece after the last Cr.
-        devNickName = My.Settings.nickNameList.Split(CChar(ControlChars.CrLf))
-        For i As Integer = 0 To devNickName.GetUpperBound(0) - 1
+        ' Entries are split on the Cr written after each entry below. Empty pieces are dropped, since
+        ' the saved settings file loses the last Cr and may turn the others into Lf.
+        devNickName = My.Settings.nickNameList.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+        For i As Integer = 0 To devNickName.GetUpperBound(0)
             Clib = devNickName(i).Split(CChar("+"))
             ' Each entry is "address+nickname". An entry without "+" or a repeated address makes
             ' this line throw.
@@ -754,10 +753,10 @@ L0:
         Dim devNickName() As String
         Dim Clib(3) As String
 
-        ' Uses the same "address+value" format as the nickname list, with the same Cr split and
+        ' Uses the same "address+value" format as the nickname list, with the same split and
         ' the same throw on a malformed or repeated entry.
-        devNickName = My.Settings.CalibrationList.Split(CChar(ControlChars.CrLf))
-        For i As Integer = 0 To devNickName.GetUpperBound(0) - 1
+        devNickName = My.Settings.CalibrationList.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+        For i As Integer = 0 To devNickName.GetUpperBound(0)
             Clib = devNickName(i).Split(CChar("+"))
             dicCalibration.Add(Clib(0), Clib(1))
         Next
@@ -803,8 +802,8 @@ L0:
         Dim devNickName() As String
         Dim Clib(3) As String
 
-        devNickName = My.Settings.nickNameList.Split(CChar(ControlChars.CrLf))
-        For i As Integer = 0 To devNickName.GetUpperBound(0) - 1
+        devNickName = My.Settings.nickNameList.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+        For i As Integer = 0 To devNickName.GetUpperBound(0)
             Clib = devNickName(i).Split(CChar("+"))
             dicNickName.Add(Clib(0), Clib(1))
         Next
@@ -831,8 +830,8 @@ L0:
         Dim devNickName() As String
         Dim Clib(3) As String
 
-        devNickName = My.Settings.CalibrationList.Split(CChar(ControlChars.CrLf))
-        For i As Integer = 0 To devNickName.GetUpperBound(0) - 1
+        devNickName = My.Settings.CalibrationList.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+        For i As Integer = 0 To devNickName.GetUpperBound(0)
             Clib = devNickName(i).Split(CChar("+"))
             dicNickName.Add(Clib(0), Clib(1))
         Next
