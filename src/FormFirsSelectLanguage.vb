@@ -32,6 +32,6 @@ Public Class FormFirsSelectLanguage
     Private Sub btnLanguageOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLanguageOk.Click
         ' Keeping the preselected item raises no event, so save here too.
         LanguageSwitch.WriteDefaultLanguage(CStr(cboLanguageList.SelectedValue))
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class
