@@ -197,12 +197,6 @@ Partial Public Class FormMain
                 My.Computer.FileSystem.CreateDirectory(savFile)
             End If
 
-            ' Numbering restarts at 1 and the header is written only when the current file is
-            ' missing.
-            If Not File.Exists(dataFileName) Then
-                ListNo = 1
-                My.Computer.FileSystem.WriteAllText(dataFileName, "NO ,Address,Time ,TEMP,NickName" & vbCrLf, True)
-            End If
             ' Each call writes one row per device under the same ListNo, so the file rotates after
             ' cboPerItemsNum calls. With 100, the file holds numbers 1 to 100 and call 101 opens a
             ' new file. Val gives 0 for empty or non-numeric text, which makes every call rotate.
@@ -215,6 +209,12 @@ Partial Public Class FormMain
                                                          & CStr(Date.Now.Minute) & "m" _
                                                          & CStr(Date.Now.Second) & "s"
                 dataFileName = dataFileName & ".csv"
+            End If
+            ' Numbering restarts at 1 and the header is written only when the current file is
+            ' missing.
+            If Not File.Exists(dataFileName) Then
+                ListNo = 1
+                My.Computer.FileSystem.WriteAllText(dataFileName, "NO ,Address,Time ,TEMP,NickName" & vbCrLf, True)
             End If
             For i As Integer = 0 To arrDevice.Count - 1
                 Dim dev As CDvice = arrDevice(i)
