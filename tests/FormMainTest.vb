@@ -132,13 +132,7 @@ Public MustInherit Class FormMainTest
         Public ReadOnly Mails As New List(Of String)
         Private ReadOnly listener As New TcpListener(IPAddress.Loopback, 25)
 
-        Friend Shared ReadOnly Property Settings As Global.TEMPer1W.My.MySettings
-        Get
-            Return Global.TEMPer1W.My.MySettings.Default
-        End Get
-    End Property
-
-    Public Sub New()
+        Public Sub New()
             listener.Start()
             Dim serve As New Threading.Thread(AddressOf Accept) With {.IsBackground = True}
             serve.Start()

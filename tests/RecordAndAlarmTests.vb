@@ -12,6 +12,19 @@ Public Class RecordAndAlarmTests
         Return Directory.GetFiles(folder).OrderBy(Function(name) name).Select(Function(name) File.ReadAllLines(name).Select(Function(line) line.Split(","c)(0)).ToArray()).ToArray()
     End Function
 
+    ''' <summary>Starts stopped, with e-mail alarms on and every mail field but the password filled in.</summary>
+    Private Shared Function StartMailing(ByVal smtp As String) As FormMain
+        Dim form As FormMain = Start()
+        form.rabStopRead.Checked = True
+        form.TabControl1.SelectedTab = form.tabAlarm
+        form.chbSendEmail.Checked = True
+        form.txtMailSMTP.Text = smtp
+        form.txtMailEmail.Text = "sensors@example.com"
+        form.txtMailUsername.Text = "sensors"
+        form.txtMailReciveMail.Text = "keeper@example.com"
+        Return form
+    End Function
+
     <Fact>
     Public Sub RecordingWritesARowPerSensorEachIntervalIntoTheChosenFolderAndStartsNewFiles()
         Dim first As String = NewFolder(), second As String = NewFolder()
@@ -85,15 +98,8 @@ Public Class RecordAndAlarmTests
     <Fact>
     Public Sub SeriateSendingMailsEverySensorEachIntervalAndKeepsTheMailSettings()
         Using server As New MailServer()
-            Dim form As FormMain = Start()
-            form.rabStopRead.Checked = True
-            form.TabControl1.SelectedTab = form.tabAlarm
-            form.chbSendEmail.Checked = True
-            form.txtMailSMTP.Text = "127.0.0.1"
-            form.txtMailEmail.Text = "sensors@example.com"
-            form.txtMailUsername.Text = "sensors"
+            Dim form As FormMain = StartMailing("127.0.0.1")
             form.txtMailPassword.Text = "secret"
-            form.txtMailReciveMail.Text = "keeper@example.com"
             form.rabSeriateSending.Checked = True
             form.btnSaveMailConfig.PerformClick()
             Tick(form.TimerReadTemperatrue, 2)
@@ -114,14 +120,8 @@ Public Class RecordAndAlarmTests
     <Fact>
     Public Sub OverLimitSendingMailsOnlyTheSensorsOutsideTheirLimitsOnceNoFieldIsEmpty()
         Using server As New MailServer()
-            Dim form As FormMain = Start()
-            form.rabStopRead.Checked = True
-            form.TabControl1.SelectedTab = form.tabAlarm
-            form.chbSendEmail.Checked = True
+            Dim form As FormMain = StartMailing("")
             form.rabOverLimiteSending.Checked = True
-            form.txtMailEmail.Text = "sensors@example.com"
-            form.txtMailUsername.Text = "sensors"
-            form.txtMailReciveMail.Text = "keeper@example.com"
             Tick(form.TimerReadTemperatrue, 2)
 
             Tick(form.timSaveFileAndAlarm, 61)
