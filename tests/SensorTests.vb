@@ -135,9 +135,12 @@ Public Class SensorTests
         form.rabUnitC.Checked = True
         Assert.Equal({"23.50", "23.50", "23.50", "23.50", "0", "30", "10"}, Cells(form, 0).Skip(2).Take(7))
         form.rabUnitF.Checked = True
+        form.TabControl1.SelectedTab = form.tabRealData
+        EditSensor(form, 0, "0", "95", "50", "")
+        Assert.Equal(SensorA & " 23.5 35 10", File.ReadAllLines(Bus)(0))
 
         form = Restart(form)
         Assert.True(form.rabUnitF.Checked)
-        Assert.Equal({"86", "50"}, Cells(form, 0).Skip(7).Take(2))
+        Assert.Equal({"95", "50"}, Cells(form, 0).Skip(7).Take(2))
     End Sub
 End Class
