@@ -99,6 +99,10 @@ Public MustInherit Class FormMainTest
                         End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Mono shows a message box as its MessageBoxForm, whose text is in msgbox_text, and a file or
+    ''' folder dialog as CommonDialog's DialogForm.
+    ''' </summary>
     Private Sub poll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles poll.Tick
         For Each dialog As Form In Application.OpenForms.Cast(Of Form)().ToList()
             Dim kind As Type = If(dialog.GetType().Name = "DialogForm", GetType(Form), dialog.GetType())
