@@ -34,6 +34,7 @@ Public Module LanguageSwitch
     End Function
 
     Public Sub WriteDefaultLanguage(ByVal language As String)
+        If language = "" Then Return
         Directory.CreateDirectory(Path.GetDirectoryName(defaultFile))
         File.WriteAllText(defaultFile, language)
     End Sub

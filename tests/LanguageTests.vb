@@ -8,6 +8,9 @@ Public Class LanguageTests
         Answer(Of FormFirsSelectLanguage)(Sub(dialog)
                                               listed.AddRange(dialog.cboLanguageList.Items.Cast(Of DataRowView)().Select(Function(row) CStr(row("languageName"))))
                                               dialog.cboLanguageList.SelectedIndex = 1
+                                              ' Return, as Mono handles it: a key press in the combo's text box drops the selection.
+                                              Dim textBox As Object = GetType(ComboBox).GetField("textbox_ctrl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog.cboLanguageList)
+                                              GetType(TextBox).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(textBox, {New KeyPressEventArgs(ChrW(13))})
                                               dialog.btnLanguageOk.PerformClick()
                                           End Sub)
 
@@ -19,6 +22,7 @@ Public Class LanguageTests
         form.btnUpdateOK.PerformClick()
         Assert.Equal("请先选择一个设备", Messages.Last())
         Assert.False(Settings.firstRunProgramer)
+        Assert.Equal("实时数据", Restart(form).tabRealData.Text)
     End Sub
 
     <Fact>
