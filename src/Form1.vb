@@ -205,8 +205,12 @@ Partial Public Class FormMain
                         If temp_max < temp_min Then
                             temp_max = 52
                             temp_min = 0
+                            owd_18B20 = owd
                             owd_18B20.setTemperatureAlarm(1, temp_max, CType(state, SByte()))
                             owd_18B20.setTemperatureAlarm(0, temp_min, CType(state, SByte()))
+                            owd_18B20.writeDevice(CType(state, SByte()))
+                            newDevice.UpperLimit = temp_max
+                            newDevice.LowerLimit = temp_min
 
                         End If
                         Dim newItem As New ListViewItem(CStr(i1))

@@ -151,8 +151,8 @@ Partial Public Class FormMain
                 MessageBox.Show(indexHtValue(htShowText, "DeviceError"))
             End Try
         Finally
-            ' If no adapter was obtained, the first call here throws and the empty catch leaves
-            ' the list empty. The timers are still started below.
+            ' If no adapter was obtained, the first call here throws and the catch reports it with
+            ' the list empty. The timers start below only when Reading is chosen.
             Try
                 My.MySettings.Default.Adapter_Name = adapter.getAdapterName()
                 My.MySettings.Default.Adapter_Port = adapter.getPortName()
@@ -242,12 +242,12 @@ Partial Public Class FormMain
                 '初始化状态为正常检测状态
                 rabNormal.Checked = True
             Catch ex As Exception
-
+                MessageBox.Show(indexHtValue(htShowText, "DeviceError"))
             End Try
         End Try
         isFormLoadOver = True
-        TimerReadTemperatrue.Enabled = True
-        timSaveFileAndAlarm.Enabled = True
+        TimerReadTemperatrue.Enabled = rabRead.Checked
+        timSaveFileAndAlarm.Enabled = rabRead.Checked
 
     End Sub
 

@@ -32,6 +32,32 @@ Public Class SensorTests
         Assert.Equal({"0", "000002AB12CD", "-", "-", "-", "-", "0", "52", "0", ""}, Cells(form, 0))
         Assert.Equal({"1", "000002AB34EF", "-", "-", "-", "-", "-0.5", "26", "15", "cellar"}, Cells(form, 1))
         Assert.Equal(SensorA & " 23.5 52 0", File.ReadAllLines(Bus)(0))
+
+        WriteBus(SensorA & " 23.5 10 30", SensorB & " 27.25 26 15")
+        form.btnRefresh.PerformClick()
+        Assert.Equal({"52", "0"}, Cells(form, 0).Skip(7).Take(2))
+        Assert.Equal(SensorA & " 23.5 52 0", File.ReadAllLines(Bus)(0))
+    End Sub
+
+    <Fact>
+    Public Sub FindReportsASensorThatCannotBeRead()
+        WriteBus(SensorA & " 23.5 30 10", "3D000002AB56EF28 20", SensorB & " 27.25 26 15")
+
+        Dim form As FormMain = Start()
+
+        Assert.Equal("Cannot reach the 1-Wire adapter or the device", Messages.Single())
+        Assert.Equal(1, form.lvwMain.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ASavedStopStartsWithTheTimersOff()
+        Settings.rabReadOrStop = False
+        Dim form As FormMain = Global.TEMPer1W.My.MyProject.Forms.FormMain
+
+        form.Show()
+
+        Assert.True(form.rabStopRead.Checked)
+        Assert.False(form.TimerReadTemperatrue.Enabled Or form.timSaveFileAndAlarm.Enabled)
     End Sub
 
     <Fact>
