@@ -23,7 +23,7 @@ Partial Public Class FormMain
     Dim adapter As DSPortAdapter
     Dim owd_enum As java.util.Enumeration
     Dim owd As OneWireContainer
-    Dim owd_18B20 As OneWireContainer28
+    Dim owd_18B20 As TemperatureContainer
     Dim state As Object
     Dim tc As TemperatureContainer
 #End Region

@@ -416,7 +416,7 @@ Partial Public Class FormMain
             Dim dev = CType(arrDevice(turnNO), CDvice)
 
             Try
-                owd_18B20 = CType(adapter.getDeviceContainer(dev.DeviceAddress), com.dalsemi.onewire.container.OneWireContainer28)
+                owd_18B20 = CType(adapter.getDeviceContainer(dev.DeviceAddress), TemperatureContainer)
                 If (TypeOf owd_18B20 Is TemperatureContainer) Then
 
                     tc = owd_18B20
@@ -430,12 +430,13 @@ Partial Public Class FormMain
                     dev.TEMP = tc.getTemperature(state)
                     Dim warningN, warningM As Boolean
 
-                    ' Here TEMP is the raw reading, before timerReadRefresh applies unit
-                    ' conversion and calibration.
-                    If dev.TEMP > dev.UpperLimit Then
+                    ' Here TEMP is the raw reading in Celsius, before timerReadRefresh applies unit
+                    ' conversion and calibration, so it is compared in the unit of the limits.
+                    Dim shownTEMP As Double = IIf(Unit_COrF, dev.TEMP, TempCtoF(dev.TEMP))
+                    If shownTEMP > dev.UpperLimit Then
                         warningM = True
                     End If
-                    If dev.TEMP < dev.LowerLimit Then
+                    If shownTEMP < dev.LowerLimit Then
                         warningN = True
                     End If
                     ' In alarm view, only sensors outside their limits stay listed. A row is
@@ -489,16 +490,21 @@ Partial Public Class FormMain
                 End If
             Catch err As Exception
 
-                ' Marks the row at the same index as the device being read.
-                lvwMain.Items(turnNO).BackColor = Color.Red
-                lvwMain.Items(turnNO).SubItems(2).Text = "-"
+                ' Marks the row of the device being read, found by its address.
+                For Each item1 As ListViewItem In lvwMain.Items
+                    If item1.SubItems(1).Text = dev.DeviceAddress.Substring(2, 12) Then
+                        item1.BackColor = Color.Red
+                        item1.SubItems(2).Text = "-"
+                    End If
+                Next
             End Try
             ' The index advances even when the read failed, so a failing sensor does not hold up
             ' the others.
             turnNO = turnNO + 1
-            adapter.endExclusive()
         Catch err As Exception
             labErorrMsg.Text = err.ToString
+        Finally
+            If adapter IsNot Nothing Then adapter.endExclusive()
         End Try
     End Sub
     ''' <summary>

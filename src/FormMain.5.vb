@@ -136,8 +136,7 @@ L0:
                 Exit Sub
             End If
 
-            ' txtNO holds the device's position in arrDevice, and the same index picks the list
-            ' view row below.
+            ' txtNO holds the device's position in arrDevice; the row below is the selected one.
             Index = Me.txtNO.Text
             selectDevice = Me.arrDevice(Index)
             ' Equal limits are accepted. Only an upper limit below the lower one is refused.
@@ -170,10 +169,10 @@ L0:
                 MessageBox.Show("setting success")
 
                 ' List columns 6 to 9 show calibration, upper limit, lower limit and nickname.
-                lvwMain.Items(Index).SubItems(6).Text = Me.txtCalibration.Text
-                lvwMain.Items(Index).SubItems(7).Text = Me.txtUpper.Text
-                lvwMain.Items(Index).SubItems(8).Text = Me.txtLower.Text
-                lvwMain.Items(Index).SubItems(9).Text = Me.txtNickName.Text
+                aa(aa.Count - 1).SubItems(6).Text = Me.txtCalibration.Text
+                aa(aa.Count - 1).SubItems(7).Text = Me.txtUpper.Text
+                aa(aa.Count - 1).SubItems(8).Text = Me.txtLower.Text
+                aa(aa.Count - 1).SubItems(9).Text = Me.txtNickName.Text
 
                 ' Both calls write the values of every device in arrDevice to the settings, not
                 ' only this one.

@@ -91,6 +91,15 @@ Public Class SensorTests
 
         Assert.Equal("-", Cells(form, 0)(2))
         Assert.Equal(Color.Red, form.lvwMain.Items(0).BackColor)
+
+        WriteBus()
+        form.btnRefresh.PerformClick()
+        Tick(form.TimerReadTemperatrue)
+        Dim adapter As Object = GetType(FormMain).GetField("adapter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form)
+        Assert.True(Threading.Tasks.Task.Run(Sub()
+                                 adapter.beginExclusive(True)
+                                 adapter.endExclusive()
+                             End Sub).Wait(2000))
     End Sub
 
     <Fact>
@@ -104,6 +113,18 @@ Public Class SensorTests
         Tick(form.TimerReadTemperatrue, 3)
 
         Assert.Equal({"000002AB34EF"}, form.lvwMain.Items.Cast(Of ListViewItem)().Select(Function(row) row.SubItems(1).Text))
+
+        form.TabControl1.SelectedTab = form.tabSetting
+        form.rabUnitF.Checked = True
+        form.TabControl1.SelectedTab = form.tabRealData
+        Tick(form.TimerReadTemperatrue, 3)
+        Assert.Equal({"000002AB34EF"}, form.lvwMain.Items.Cast(Of ListViewItem)().Select(Function(row) row.SubItems(1).Text))
+        EditSensor(form, 0, "0", "80", "59", "cellar")
+        Assert.Equal({"80", "59", "cellar"}, Cells(form, 0).Skip(7))
+        WriteBus(SensorA & " 23.5 30 10", "3D000002AB56EF28 20 25 5")
+        Tick(form.TimerReadTemperatrue, 3)
+        Assert.Equal("-", Cells(form, 0)(2))
+        Assert.Equal(Color.Red, form.lvwMain.Items(0).BackColor)
     End Sub
 
     <Fact>

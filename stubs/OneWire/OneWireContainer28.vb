@@ -31,11 +31,11 @@ Namespace com.dalsemi.onewire.container
             Return state(AlarmIndex(alarmType))
         End Function
 
-        Public Sub setTemperatureAlarm(alarmType As Integer, alarmValue As Double, state As SByte())
+        Public Overrides Sub setTemperatureAlarm(alarmType As Integer, alarmValue As Double, state As SByte())
             state(AlarmIndex(alarmType)) = CSByte(Math.Round(alarmValue, MidpointRounding.AwayFromZero))
         End Sub
 
-        Public Sub writeDevice(state As SByte())
+        Public Overrides Sub writeDevice(state As SByte())
             BusFile.WriteAlarms(getAddressAsString(), state(2), state(3))
         End Sub
 

@@ -19,6 +19,10 @@ Namespace com.dalsemi.onewire.container
 
         Public MustOverride Function getTemperature(state As SByte()) As Double
 
+        Public MustOverride Sub setTemperatureAlarm(alarmType As Integer, alarmValue As Double, state As SByte())
+
+        Public MustOverride Sub writeDevice(state As SByte())
+
     End Class
 
 End Namespace
