@@ -252,7 +252,7 @@ Partial Public Class FormMain
         Dim fileName As String = txtAWaveFile.Text
         Dim openFile As OpenFileDialog = New OpenFileDialog()
         With openFile
-            .FileName = Application.StartupPath & fileName
+            .FileName = Path.Combine(Application.StartupPath, fileName)
             .Filter = "wave files|*.wav"
         End With
         openFile.ShowDialog()

@@ -79,6 +79,10 @@ Public Class RecordAndAlarmTests
         form.chbAlarmSound.Checked = True
         form.chbAlarmExecuteApp.Checked = True
         Assert.True(form.gboxAlarmSound.Enabled And form.gboxAlamExeFile.Enabled)
+        form.txtAWaveFile.Text = "alarm.wav"
+        Answer(Of Form)(Sub(dialog) dialog.Controls.OfType(Of Button)().First(Function(button) button.Text = "Cancel").PerformClick())
+        form.btnAWaveFileBrowse.PerformClick()
+        Assert.Equal(Path.Combine(Application.StartupPath, "alarm.wav"), Path.Combine(Application.StartupPath, form.txtAWaveFile.Text))
         AnswerFile(wave)
         form.btnAWaveFileBrowse.PerformClick()
         AnswerFile(program)
