@@ -264,8 +264,7 @@ Partial Public Class FormMain
 
     Delegate Sub SetDeleg()
     ''' <summary>
-    ''' This runs on a thread-pool thread through BeginInvoke, so it only flips the flag and saves
-    ''' the setting and must not touch controls.
+    ''' Flips the flag and saves the setting; the chart's own 3D button has already switched the view.
     ''' </summary>
     Sub setDel()
         is3D = Not is3D
@@ -277,8 +276,7 @@ Partial Public Class FormMain
         ' Every item on this strip needs a Tag, since calling ToString on a missing Tag throws.
         Select Case e.ClickedItem.Tag.ToString
             Case "bView3D"
-                Dim asyncDel As New SetDeleg(AddressOf setDel)
-                asyncDel.BeginInvoke(Nothing, Nothing)
+                setDel()
             Case Else
         End Select
 

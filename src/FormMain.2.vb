@@ -27,6 +27,7 @@ Partial Public Class FormMain
         Dim recentCOM As String = My.Settings.recentCOM
 
         Dim availableCOM() As String = System.IO.Ports.SerialPort.GetPortNames()
+        If availableCOM.Length = 0 Then Exit Sub
 
         '将可选择的最后一个端口
         Dim lastCOM As String = availableCOM(availableCOM.GetUpperBound(0))

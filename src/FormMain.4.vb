@@ -130,7 +130,7 @@ Partial Public Class FormMain
                             ' long.
                             tmpHtmlMessage = tmpHtmlMessage & "Alarm NO:" & CStr(dev.DeviceNO) & " " _
                                           & "Address:" & dev.DeviceAddress.Substring(2, 12) & " " _
-                                          & "TEMP:" & CStr(dev.TEMP) & "" _
+                                          & "TEMP:" & CStr(dev.TEMP) & " " _
                                           & "NickName:" & dev.NickName & " <br> "
                         Next
                         If tmpHtmlMessage = "" Then

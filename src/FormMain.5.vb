@@ -40,7 +40,7 @@ Partial Public Class FormMain
         End If
         If (higherCalibra >= 0 And higherCalibra <= 8) Then
             strBin &= "0"
-        ElseIf (higherCalibra >= -8 Or higherCalibra <= -1) Then
+        ElseIf (higherCalibra >= -8 And higherCalibra <= -1) Then
             strBin &= "1"
             higherCalibra = 0 - higherCalibra
         End If
@@ -453,7 +453,7 @@ L0:
                         Exit Sub
                     End If
                     If j = 2 And ByteLen = 0 Then
-                        If searchARF(i) Then
+                        If Not searchARF(i) Then
                             searchARF(i) = True
                             i = i - 1
                         End If

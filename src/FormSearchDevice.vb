@@ -12,6 +12,7 @@ Public Class FormSearchDevice
         ' Values of 100 or more are clamped, so the bar never goes past its maximum of 100.
         If progress >= 100 Then
             progressbarMain.Value = 100
+            labProgress.Text = "100.0%"
         Else
             ' CInt rounds, so 45.6 puts the bar at 46 while the label reads 45.6%.
             progressbarMain.Value = CInt(progress)

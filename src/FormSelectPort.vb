@@ -30,7 +30,7 @@ Public Class FormSelectPort
         Try
             adapters = OneWireAccessProvider.enumerateAllAdapters()
         Catch ex As Exception
-
+            Exit Sub
         End Try
         While adapters.hasMoreElements '①先尝试遍历所有的一PortAdapter
             Dim pcdrom As Object = adapters.nextElement()
@@ -55,7 +55,7 @@ Public Class FormSelectPort
             End If
         Next
         If My.Settings.Adapter_Port <> "" Then
-            Me.cboPort.SelectedText = My.Settings.Adapter_Port
+            Me.cboPort.SelectedItem = My.Settings.Adapter_Port
         End If
     End Sub
 
