@@ -7,9 +7,9 @@ Public Class RecordAndAlarmTests
         Return folder
     End Function
 
-    ''' <summary>The first column of each line of each record file in the folder, file by file.</summary>
+    ''' <summary>The first column of each line of each record file in the folder, the oldest file first.</summary>
     Private Shared Function Numbers(ByVal folder As String) As String()()
-        Return Directory.GetFiles(folder).OrderBy(Function(name) name).Select(Function(name) File.ReadAllLines(name).Select(Function(line) line.Split(","c)(0)).ToArray()).ToArray()
+        Return Directory.GetFiles(folder).OrderBy(Function(name) File.GetLastWriteTimeUtc(name)).Select(Function(name) File.ReadAllLines(name).Select(Function(line) line.Split(","c)(0)).ToArray()).ToArray()
     End Function
 
     ''' <summary>Starts stopped, with e-mail alarms on and every mail field but the password filled in.</summary>
