@@ -21,7 +21,7 @@ Partial Public Class FormMain
         Return Nothing
     End Function
     Public Shared isSearchOver As Boolean = False
-    Private Sub eumeComPort()
+    Private Sub enumComPort()
         '枚举可选的COM EnumProps()组建没有见过。
 
         Dim recentCOM As String = My.Settings.recentCOM
@@ -53,7 +53,7 @@ Partial Public Class FormMain
                 Me.TimerReadTemperatrue.Enabled = False
                 ' Records that this method stopped the timer, so only then is it restarted at the
                 ' end.
-                isColoseTime = True '关闭后读取数据时钟。
+                isTimerClosed = True '关闭后读取数据时钟。
             End If
 
             '看看适配器的断电事件情况，不行就睡眠1秒。
@@ -74,18 +74,18 @@ Partial Public Class FormMain
             '这里是为了查找设备，画出表格，而不是为了更新数据
             owd_enum = adapter.getAllDeviceContainers()
 
-            Dim mun As Integer = AxTChartMain.Series.Count '获取已存在数量
+            Dim seriesCount As Integer = AxTChartMain.Series.Count '获取已存在数量
             Dim i As Integer
 
             '有可能这个数组为空，再次刷新，需要移除全部series
-            For i = 1 To mun - 1
+            For i = 1 To seriesCount - 1
                 ' Removes from the highest index down to index 1, so series 0 is always kept. With
                 ' 3 series, i=1 removes index 2 and i=2 removes index 1; with 0 or 1 series the
                 ' loop does nothing.
-                AxTChartMain.Series.RemoveAt(mun - i)
+                AxTChartMain.Series.RemoveAt(seriesCount - i)
             Next
-            '通过原码考证出来的结果： 移除数据不能是( mun - 0)，
-            'i也不能从mun开始从0开始是 (mun-0) 时候会提示报错，报错信息：
+            '通过原码考证出来的结果： 移除数据不能是( seriesCount - 0)，
+            'i也不能从seriesCount开始从0开始是 (seriesCount-0) 时候会提示报错，报错信息：
             '不能从零开始设置失效范围，必须是1到值之间的数，
 
 
@@ -119,11 +119,11 @@ Partial Public Class FormMain
                         lowerLimit = convertToFahrenheit(lowerLimit)
                     End If
 
-                    Dim isAlreadyExictInArr As Boolean = False
+                    Dim isAlreadyExistInArr As Boolean = False
                     '不同条件下
                     For Each item As CDvice In arrDevice
                         If item.DeviceAddress = owd.getAddressAsString Then
-                            isAlreadyExictInArr = True '已经存在。仍然执行继续下一行
+                            isAlreadyExistInArr = True '已经存在。仍然执行继续下一行
                         End If
                     Next
                     '初始化一个Device
@@ -134,7 +134,7 @@ Partial Public Class FormMain
                     cDevice.DeviceAddress = owd.getAddressAsString
                     ' Calibration and nickname are looked up from the device just built, using its
                     ' address.
-                    cDevice.ClibrationTEMP = Me.getCalibration(cDevice)
+                    cDevice.CalibrationTEMP = Me.getCalibration(cDevice)
                     cDevice.UpperLimit = upperLimit
                     cDevice.LowerLimit = lowerLimit
 
@@ -148,9 +148,9 @@ Partial Public Class FormMain
             End While
 
             '恢复开始读取状态
-            If (isColoseTime) Then '关闭之后才能重新开始
+            If (isTimerClosed) Then '关闭之后才能重新开始
                 TimerReadTemperatrue.Enabled = True
-                isColoseTime = False
+                isTimerClosed = False
             End If
 
         End If

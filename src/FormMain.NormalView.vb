@@ -60,10 +60,10 @@ Partial Public Class FormMain
         End If
     End Sub
 
-    Private Sub checkRealyThermocoupControl(ByVal address As Byte)
+    Private Sub checkRelayThermocoupleControl(ByVal address As Byte)
 
     End Sub
-    Private Sub openRealyThermocoupleControl(ByVal address As Byte)
+    Private Sub openRelayThermocoupleControl(ByVal address As Byte)
         ' The request frame is six bytes: &H55 start, relay address, &H11 command, two data bytes
         ' and &HAA end. The reply is checked against the same start, command and end bytes.
         Dim cmd(5) As Byte
@@ -121,11 +121,11 @@ Partial Public Class FormMain
                 Dim temp_max As Double
                 Dim temp_min As Double
 
-                ' Timed reads pause during the search, and isColoseTime records that the timer was
+                ' Timed reads pause during the search, and isTimerClosed records that the timer was
                 ' running so it can be restarted afterwards.
                 If Me.TimerReadTemperatrue.Enabled Then
                     Me.TimerReadTemperatrue.Enabled = False
-                    isColoseTime = True
+                    isTimerClosed = True
                 End If
 
                 ' The adapter is reset and set to search every device of every family at regular
@@ -149,7 +149,7 @@ Partial Public Class FormMain
                 deviceNO = 0
                 Me.lastCurveNO = 0
 
-                Dim i1 As Integer = 0
+                Dim rowIndex As Integer = 0
                 temp_max = 0.0
                 temp_min = 0.0
                 Dim newDevice As CDvice
@@ -192,7 +192,7 @@ Partial Public Class FormMain
                         ' getNickName are given the whole record.
                         newDevice.DeviceAddress = owd.getAddressAsString()
                         '设置校准值
-                        newDevice.ClibrationTEMP = Me.getCalibration(newDevice)
+                        newDevice.CalibrationTEMP = Me.getCalibration(newDevice)
                         newDevice.UpperLimit = temp_max
                         newDevice.LowerLimit = temp_min
 
@@ -213,7 +213,7 @@ Partial Public Class FormMain
                             newDevice.LowerLimit = temp_min
 
                         End If
-                        Dim newItem As New ListViewItem(CStr(i1))
+                        Dim newItem As New ListViewItem(CStr(rowIndex))
                         ' Shows 12 characters from index 2 of the address string, so the address
                         ' must be at least 14 characters long.
                         newItem.SubItems.Add(newDevice.DeviceAddress.Substring(2, 12))
@@ -223,19 +223,19 @@ Partial Public Class FormMain
                         newItem.SubItems.Add("-")
                         newItem.SubItems.Add("-")
                         newItem.SubItems.Add("-")
-                        newItem.SubItems.Add(CStr(newDevice.ClibrationTEMP))
+                        newItem.SubItems.Add(CStr(newDevice.CalibrationTEMP))
                         newItem.SubItems.Add(CStr(newDevice.UpperLimit))
                         newItem.SubItems.Add(CStr(newDevice.LowerLimit))
                         newItem.SubItems.Add(newDevice.NickName)
                         Me.lvwMain.Items.Add(newItem)
-                        i1 += 1
+                        rowIndex += 1
                     End If
                 End While
 
-                If Me.isColoseTime Then
+                If Me.isTimerClosed Then
                     '遍历完强制通道后，还原定时器
                     Me.TimerReadTemperatrue.Enabled = True
-                    Me.isColoseTime = False
+                    Me.isTimerClosed = False
                 End If
             End If
         End If
@@ -266,7 +266,7 @@ Partial Public Class FormMain
     ''' <summary>
     ''' Flips the flag and saves the setting; the chart's own 3D button has already switched the view.
     ''' </summary>
-    Sub setDel()
+    Sub toggle3D()
         is3D = Not is3D
         My.Settings.Is3D = is3D
         My.Settings.Save()
@@ -276,7 +276,7 @@ Partial Public Class FormMain
         ' Every item on this strip needs a Tag, since calling ToString on a missing Tag throws.
         Select Case e.ClickedItem.Tag.ToString
             Case "bView3D"
-                setDel()
+                toggle3D()
             Case Else
         End Select
 
@@ -333,34 +333,34 @@ Public Class CDvice
         End Set
     End Property
 
-    Dim _alivTime As Integer
+    Dim _aliveTime As Integer
 
-    Public Property AliveTiem() As Integer
+    Public Property AliveTime() As Integer
         Get
-            Return _alivTime
+            Return _aliveTime
         End Get
         Set(ByVal value As Integer)
-            _alivTime = value
+            _aliveTime = value
         End Set
     End Property
 
-    Private _devieAddress As String
+    Private _deviceAddress As String
     Public Property DeviceAddress() As String
         Get
-            Return _devieAddress
+            Return _deviceAddress
         End Get
         Set(ByVal value As String)
-            _devieAddress = value
+            _deviceAddress = value
         End Set
     End Property
 
-    Private _clibrationTEMP As Double = 0.0
-    Public Property ClibrationTEMP() As Double
+    Private _calibrationTEMP As Double = 0.0
+    Public Property CalibrationTEMP() As Double
         Get
-            Return _clibrationTEMP
+            Return _calibrationTEMP
         End Get
         Set(ByVal value As Double)
-            _clibrationTEMP = value
+            _calibrationTEMP = value
         End Set
     End Property
 

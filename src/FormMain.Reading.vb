@@ -15,7 +15,7 @@ Imports com.dalsemi.onewire.application.monitor
 Partial Public Class FormMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmNetTEMP16_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         If My.MySettings.Default.firstRunProgramer = True Then
             Dim frm As New FormFirsSelectLanguage
@@ -121,7 +121,7 @@ Partial Public Class FormMain
         '获取上次打开的Adapter及Port
 
         If My.MySettings.Default.Adapter_Port = "" Then
-            eumeComPort()
+            enumComPort()
         End If
 
         Try
@@ -136,10 +136,10 @@ Partial Public Class FormMain
 
                 adapter = OneWireAccessProvider.getAdapter(tempAdapter, tempPort)
             End If
-        Catch erorr As Exception
+        Catch err As Exception
             Try
-                Dim FromSelectPort As New FormSelectPort
-                FromSelectPort.ShowDialog()
+                Dim formSelectPort As New FormSelectPort
+                formSelectPort.ShowDialog()
                 Dim AdapterName = My.MySettings.Default.Adapter_Name
                 Dim AdapterPort = My.MySettings.Default.Adapter_Port
                 If AdapterName = Nothing Or AdapterName.Length = 0 Or AdapterPort = Nothing Or AdapterPort.Length = 0 Then
@@ -191,7 +191,7 @@ Partial Public Class FormMain
                         DeviceNode.DeviceNO = deviceNO
                         DeviceNode.DeviceAddress = owd.getAddressAsString()
 
-                        DeviceNode.ClibrationTEMP = getCalibration(DeviceNode)
+                        DeviceNode.CalibrationTEMP = getCalibration(DeviceNode)
                         DeviceNode.UpperLimit = iTempHighLimit
                         DeviceNode.LowerLimit = iTempLowLimit
                         DeviceNode.NickName = getNickName(DeviceNode)
@@ -227,7 +227,7 @@ Partial Public Class FormMain
                         lvwItems.SubItems.Add("-")
                         lvwItems.SubItems.Add("-")
                         lvwItems.SubItems.Add("-")
-                        lvwItems.SubItems.Add(DeviceNode.ClibrationTEMP)
+                        lvwItems.SubItems.Add(DeviceNode.CalibrationTEMP)
                         lvwItems.SubItems.Add(DeviceNode.UpperLimit)
                         lvwItems.SubItems.Add(DeviceNode.LowerLimit)
                         lvwItems.SubItems.Add(DeviceNode.NickName)
@@ -295,7 +295,7 @@ Partial Public Class FormMain
 
         ' Example: a reading of 25.00 with calibration -0.50 becomes 24.50. That value is stored
         ' on the matching device and used for max, min, average and the chart.
-        dev.TEMP += devMatch.ClibrationTEMP
+        dev.TEMP += devMatch.CalibrationTEMP
         devMatch.TEMP = dev.TEMP
         If devMatch.IsFirstData Then
 
@@ -470,7 +470,7 @@ Partial Public Class FormMain
                                 lvwItems.SubItems.Add("-")
                                 lvwItems.SubItems.Add("-")
                                 lvwItems.SubItems.Add("-")
-                                lvwItems.SubItems.Add(dev.ClibrationTEMP)
+                                lvwItems.SubItems.Add(dev.CalibrationTEMP)
                                 lvwItems.SubItems.Add(dev.UpperLimit)
                                 lvwItems.SubItems.Add(dev.LowerLimit)
                                 lvwItems.SubItems.Add(dev.NickName)
@@ -528,7 +528,7 @@ Partial Public Class FormMain
     Sub PlaySound(ByVal soundFile As String) '播放wav Sub
         If File.Exists(soundFile) Then
             Dim p As New PlaySound
-            p.a(soundFile)
+            p.Play(soundFile)
         End If
     End Sub
 
@@ -548,7 +548,7 @@ Partial Public Class FormMain
     ''' <summary>
     ''' 选择ListView中的列表项显示到txt中
     ''' </summary>
-    Private Sub lvwA_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwMain.SelectedIndexChanged
+    Private Sub lvwMain_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwMain.SelectedIndexChanged
         Dim lvwSelectItem As ListView.SelectedListViewItemCollection
         lvwSelectItem = lvwMain.SelectedItems
         If lvwSelectItem.Count = 0 Then
@@ -565,7 +565,7 @@ Partial Public Class FormMain
     ''' <summary>
     ''' 选择了不同的listview列表项，将之前的更改的昵称不过来，如果没有此判断将没有成功更改。
     ''' </summary>
-    Private Sub txtANickname_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNickName.Leave
+    Private Sub txtNickName_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNickName.Leave
         ' With nothing selected, the index Count - 1 is -1. The error that follows is ignored, and
         ' the nickname is not applied.
         On Error Resume Next
@@ -592,7 +592,7 @@ Partial Public Class FormMain
         My.MySettings.Default.AlarmExecureFile = chbAlarmExecuteApp.Checked
         My.MySettings.Default.Save()
     End Sub
-    Private Sub chbAlarmSendEmail_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chbSendEmail.CheckedChanged
+    Private Sub chbSendEmail_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chbSendEmail.CheckedChanged
         gboxEmailConfig.Enabled = chbSendEmail.Checked
         My.MySettings.Default.AlarmSendMail = chbSendEmail.Checked
         My.MySettings.Default.Save()

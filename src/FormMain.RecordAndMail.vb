@@ -13,7 +13,7 @@ Imports System.Runtime.InteropServices
 Partial Public Class FormMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub timSaveFile_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timSaveFileAndAlarm.Tick
+    Private Sub timSaveFileAndAlarm_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timSaveFileAndAlarm.Tick
         If isFormLoadOver Then
             Try
                 If saveFileTimeCount >= numRecordInterval.Value Then
@@ -103,9 +103,9 @@ Partial Public Class FormMain
                             eProviderEmail.SetError(txtMailEmail, "")
                         End If
 
-                        If SendEmail.sendEmial(txtMailSMTP.Text, txtMailEmail.Text, txtMailUsername.Text, txtMailPassword.Text, "USB9097 " & txtMailPerfix.Text, tmpHtmlMessage, txtMailReciveMail.Text) Then
-                            MailSueecss = MailSueecss + 1
-                            labSendEmailCount.Text = indexHtValue(htShowText, "sendCount") & MailSueecss
+                        If SendEmail.sendEmail(txtMailSMTP.Text, txtMailEmail.Text, txtMailUsername.Text, txtMailPassword.Text, "USB9097 " & txtMailPerfix.Text, tmpHtmlMessage, txtMailReciveMail.Text) Then
+                            MailSuccess = MailSuccess + 1
+                            labSendEmailCount.Text = indexHtValue(htShowText, "sendCount") & MailSuccess
                             If chbAutoTest.Checked Then
                                 My.Settings.TestEmailCount = My.Settings.TestEmailCount + 1
                             End If
@@ -156,9 +156,9 @@ Partial Public Class FormMain
                             eProviderEmail.SetError(txtMailEmail, "")
                         End If
 
-                        If SendEmail.sendEmial(txtMailSMTP.Text, txtMailEmail.Text, txtMailUsername.Text, txtMailPassword.Text, "USB9097 " & txtMailPerfix.Text, tmpHtmlMessage, txtMailReciveMail.Text) Then
-                            MailSueecss = MailSueecss + 1
-                            labSendEmailCount.Text = indexHtValue(htShowText, "sendCount") & MailSueecss
+                        If SendEmail.sendEmail(txtMailSMTP.Text, txtMailEmail.Text, txtMailUsername.Text, txtMailPassword.Text, "USB9097 " & txtMailPerfix.Text, tmpHtmlMessage, txtMailReciveMail.Text) Then
+                            MailSuccess = MailSuccess + 1
+                            labSendEmailCount.Text = indexHtValue(htShowText, "sendCount") & MailSuccess
                             If chbAutoTest.Checked Then
                                 My.Settings.TestEmailCount = My.Settings.TestEmailCount + 1
                             End If
@@ -382,7 +382,7 @@ Partial Public Class FormMain
         End If
     End Sub
 
-    Private Sub fistRefreshLvwAll(ByVal dev As CDvice)
+    Private Sub firstRefreshLvwAll(ByVal dev As CDvice)
         For Each lvsi As ListViewItem In lvwMain.Items
             ' Compares against the full address, which only rows from AddOneDeviceToLvwAll hold.
             ' Rows from updateLvwMainInfo keep a 12-character slice and never match. Only the
@@ -407,7 +407,7 @@ Partial Public Class FormMain
             lvsi.SubItems.Add(Format(dev.MinTEMP, "00.00"))
             lvsi.SubItems.Add(Format(dev.AvgTEMP, "00.00"))
 
-            lvsi.SubItems.Add(dev.ClibrationTEMP.ToString)
+            lvsi.SubItems.Add(dev.CalibrationTEMP.ToString)
             lvsi.SubItems.Add(dev.UpperLimit.ToString)
             lvsi.SubItems.Add(dev.LowerLimit.ToString)
             If dev.NickName Is Nothing Or dev.NickName = "" Then
@@ -416,9 +416,9 @@ Partial Public Class FormMain
                 lvsi.SubItems.Add(dev.NickName.ToString)
             End If
 
-            ' Rows with AliveTiem below -1 are drawn red, and every value column, nickname
+            ' Rows with AliveTime below -1 are drawn red, and every value column, nickname
             ' included, shows "-".
-            If dev.AliveTiem < -1 Then
+            If dev.AliveTime < -1 Then
                 lvsi.BackColor = Color.Red
                 lvsi.SubItems(2).Text = "-"
                 lvsi.SubItems(3).Text = "-"
@@ -446,7 +446,7 @@ Partial Public Class FormMain
         lvsi.SubItems.Add(newDev.MinTEMP.ToString)
         lvsi.SubItems.Add(newDev.AvgTEMP.ToString)
 
-        lvsi.SubItems.Add(newDev.ClibrationTEMP.ToString)
+        lvsi.SubItems.Add(newDev.CalibrationTEMP.ToString)
         lvsi.SubItems.Add(newDev.UpperLimit.ToString)
         lvsi.SubItems.Add(newDev.LowerLimit.ToString)
         lvsi.SubItems.Add("-")

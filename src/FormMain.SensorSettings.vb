@@ -12,7 +12,7 @@ Partial Public Class FormMain
     ''' decimal digit in 4 bits. For "2.5" the bits are 0 010 0101, which gives 37. For "-1.5" they
     ''' are 1 001 0101, which gives 149.
     ''' </summary>
-    Function getConverResualt(ByVal txt As String) As Byte
+    Function getConvertResult(ByVal txt As String) As Byte
         Dim intValue As Double
         Dim strBin As String
         Dim i As Integer
@@ -102,23 +102,23 @@ L0:
         Return -1
     End Function
     ''' <summary>
-    ''' Splits the low 16 bits of source into two bytes. For example, 4660 (0x1234) gives hight 0x12
+    ''' Splits the low 16 bits of source into two bytes. For example, 4660 (0x1234) gives high 0x12
     ''' and lower 0x34.
     ''' </summary>
-    Public Sub convertToHex(ByVal source As Integer, ByRef hight As Byte, ByRef lower As Byte)
+    Public Sub convertToHex(ByVal source As Integer, ByRef high As Byte, ByRef lower As Byte)
         Dim HexStr As String
         HexStr = Convert.ToString(source, 16)
         ' Negative values come out as 8 hex digits of two's complement, so only the last 4 are
-        ' kept, and -1 gives 255 and 255. From 65536 up, hight gets 3 or more digits and
+        ' kept, and -1 gives 255 and 255. From 65536 up, high gets 3 or more digits and
         ' Convert.ToByte throws OverflowException.
         If source < 0 Then
             HexStr = Microsoft.VisualBasic.Right(HexStr, 4)
         End If
         lower = Convert.ToByte(Microsoft.VisualBasic.Right(HexStr, 2), 16)
         If HexStr.Length >= 3 Then
-            hight = Convert.ToByte(HexStr.Substring(0, (HexStr.Length - 2)), 16)
+            high = Convert.ToByte(HexStr.Substring(0, (HexStr.Length - 2)), 16)
         Else
-            hight = 0
+            high = 0
         End If
         'Get Hex 
     End Sub
@@ -126,12 +126,12 @@ L0:
     Private Sub btnUpdateOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdateOK.Click
         Try
 
-            Dim aa As ListView.SelectedListViewItemCollection
+            Dim selectedItems As ListView.SelectedListViewItemCollection
             Dim selectDevice As CDvice
             Dim Index As Integer
 
-            aa = Me.lvwMain.SelectedItems
-            If aa.Count = 0 Then
+            selectedItems = Me.lvwMain.SelectedItems
+            If selectedItems.Count = 0 Then
                 MessageBox.Show(indexHtValue(htShowText, "NotSelected"))
                 Exit Sub
             End If
@@ -146,7 +146,7 @@ L0:
             End If
             If Me.TimerReadTemperatrue.Enabled Then
                 Me.TimerReadTemperatrue.Enabled = False
-                isColoseTime = True
+                isTimerClosed = True
             End If
 
             If (adapter.isPresent(selectDevice.DeviceAddress)) Then
@@ -161,7 +161,7 @@ L0:
                 owd_18B20.setTemperatureAlarm(0, IIf(Unit_COrF, Val(Me.txtLower.Text), TempFtoC(Val(Me.txtLower.Text))), state)
                 owd_18B20.writeDevice(state)
 
-                selectDevice.ClibrationTEMP = Me.txtCalibration.Text
+                selectDevice.CalibrationTEMP = Me.txtCalibration.Text
                 selectDevice.UpperLimit = Me.txtUpper.Text
                 selectDevice.LowerLimit = Me.txtLower.Text
                 selectDevice.NickName = Me.txtNickName.Text
@@ -169,10 +169,10 @@ L0:
                 MessageBox.Show("setting success")
 
                 ' List columns 6 to 9 show calibration, upper limit, lower limit and nickname.
-                aa(aa.Count - 1).SubItems(6).Text = Me.txtCalibration.Text
-                aa(aa.Count - 1).SubItems(7).Text = Me.txtUpper.Text
-                aa(aa.Count - 1).SubItems(8).Text = Me.txtLower.Text
-                aa(aa.Count - 1).SubItems(9).Text = Me.txtNickName.Text
+                selectedItems(selectedItems.Count - 1).SubItems(6).Text = Me.txtCalibration.Text
+                selectedItems(selectedItems.Count - 1).SubItems(7).Text = Me.txtUpper.Text
+                selectedItems(selectedItems.Count - 1).SubItems(8).Text = Me.txtLower.Text
+                selectedItems(selectedItems.Count - 1).SubItems(9).Text = Me.txtNickName.Text
 
                 ' Both calls write the values of every device in arrDevice to the settings, not
                 ' only this one.
@@ -182,9 +182,9 @@ L0:
             Else
                 MessageBox.Show(indexHtValue(htShowText, "DeviceError"))
             End If
-            If isColoseTime Then
+            If isTimerClosed Then
                 Me.TimerReadTemperatrue.Enabled = True
-                isColoseTime = False
+                isTimerClosed = False
             End If
 
         Catch ex As Exception
@@ -264,18 +264,18 @@ L0:
         If myReciveBuffer(1) = 221 And myReciveBuffer(2) = 15 And myReciveBuffer(18) = 170 Then
             Dim tempDev As New CDvice
             tempDev.DeviceAddress = myReciveBuffer(0)
-            tempDev.ClibrationTEMP = getRestoreData(myReciveBuffer(3))
+            tempDev.CalibrationTEMP = getRestoreData(myReciveBuffer(3))
             tempDev.IsFirstData = True
-            tempDev.AliveTiem = 10
+            tempDev.AliveTime = 10
 
             If True = False Then
-                tempDev.UpperLimit = tempDev.UpperLimit - tempDev.ClibrationTEMP
-                tempDev.LowerLimit = tempDev.LowerLimit - tempDev.ClibrationTEMP
+                tempDev.UpperLimit = tempDev.UpperLimit - tempDev.CalibrationTEMP
+                tempDev.LowerLimit = tempDev.LowerLimit - tempDev.CalibrationTEMP
             Else
                 ' Limits are shifted by the calibration before any Celsius to Fahrenheit
                 ' conversion.
-                tempDev.UpperLimit = tempDev.UpperLimit + tempDev.ClibrationTEMP
-                tempDev.LowerLimit = tempDev.LowerLimit + tempDev.ClibrationTEMP
+                tempDev.UpperLimit = tempDev.UpperLimit + tempDev.CalibrationTEMP
+                tempDev.LowerLimit = tempDev.LowerLimit + tempDev.CalibrationTEMP
 
             End If
             If Not Unit_COrF Then
@@ -306,8 +306,8 @@ L0:
     Private Sub SearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         Me.rabStopRead.Checked = True
-        Dim formSearchDev As New FormSelectPort
-        formSearchDev.ShowDialog()
+        Dim formSelectPort As New FormSelectPort
+        formSelectPort.ShowDialog()
 
     End Sub
 
@@ -609,7 +609,7 @@ L0:
     ''' Sends one relay command and polls up to 4 times at 40 ms for a 7-byte reply. SP must already
     ''' be open, and a missing or wrong reply is not reported.
     ''' </summary>
-    Private Sub RelayStatusControl(ByVal addresss As Byte, ByVal temp As Boolean, ByVal hum As Boolean)
+    Private Sub RelayStatusControl(ByVal address As Byte, ByVal temp As Boolean, ByVal hum As Boolean)
         Dim RelayStatus As Byte = 0
 
 
@@ -627,7 +627,7 @@ L0:
         Dim mysendBuffer(6) As Byte
         mysendBuffer(0) = 85
         ' Unlike the query frame, byte 1 stays 0 here and the address goes in byte 2.
-        mysendBuffer(2) = addresss
+        mysendBuffer(2) = address
         mysendBuffer(3) = 162
         mysendBuffer(4) = 1
         mysendBuffer(5) = RelayStatus
@@ -683,7 +683,7 @@ L0:
     ''' Stores nicknames and calibration for every found device before the settings are saved on
     ''' close.
     ''' </summary>
-    Private Sub frmTEMPerHUM16_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
 
         setNickName()
@@ -696,16 +696,16 @@ L0:
 
         Dim dicNickName As New System.Collections.Hashtable
         Dim devNickName() As String
-        Dim Clib(3) As String
+        Dim pair(3) As String
 
         ' Entries are split on the Cr written after each entry below. Empty pieces are dropped, since
         ' the saved settings file loses the last Cr and may turn the others into Lf.
         devNickName = My.Settings.nickNameList.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
         For i As Integer = 0 To devNickName.GetUpperBound(0)
-            Clib = devNickName(i).Split(CChar("+"))
+            pair = devNickName(i).Split(CChar("+"))
             ' Each entry is "address+nickname". An entry without "+" or a repeated address makes
             ' this line throw.
-            dicNickName.Add(Clib(0), Clib(1))
+            dicNickName.Add(pair(0), pair(1))
         Next
 
         Dim get_pair As DictionaryEntry
@@ -749,15 +749,15 @@ L0:
         Dim CalibrationStr As String = String.Empty
 
         Dim dicCalibration As New System.Collections.Hashtable
-        Dim devNickName() As String
-        Dim Clib(3) As String
+        Dim devCalibration() As String
+        Dim pair(3) As String
 
         ' Uses the same "address+value" format as the nickname list, with the same split and
         ' the same throw on a malformed or repeated entry.
-        devNickName = My.Settings.CalibrationList.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
-        For i As Integer = 0 To devNickName.GetUpperBound(0)
-            Clib = devNickName(i).Split(CChar("+"))
-            dicCalibration.Add(Clib(0), Clib(1))
+        devCalibration = My.Settings.CalibrationList.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+        For i As Integer = 0 To devCalibration.GetUpperBound(0)
+            pair = devCalibration(i).Split(CChar("+"))
+            dicCalibration.Add(pair(0), pair(1))
         Next
 
         Dim get_pair As DictionaryEntry
@@ -771,7 +771,7 @@ L0:
                 If get_pair.Key = selectDev.DeviceAddress Then
                     has_the_key = True
 
-                    get_pair.Value = selectDev.ClibrationTEMP
+                    get_pair.Value = selectDev.CalibrationTEMP
                     dicCalibration.Remove(get_pair.Key)
                     dicCalibration.Add(get_pair.Key, get_pair.Value)
                     Exit For
@@ -779,7 +779,7 @@ L0:
             Next
 
             If Not has_the_key Then
-                dicCalibration.Add(selectDev.DeviceAddress, selectDev.ClibrationTEMP)
+                dicCalibration.Add(selectDev.DeviceAddress, selectDev.CalibrationTEMP)
             End If
         Next
 
@@ -799,12 +799,12 @@ L0:
     Private Function getNickName(ByVal inDev As CDvice) As String
         Dim dicNickName As New System.Collections.Hashtable
         Dim devNickName() As String
-        Dim Clib(3) As String
+        Dim pair(3) As String
 
         devNickName = My.Settings.nickNameList.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
         For i As Integer = 0 To devNickName.GetUpperBound(0)
-            Clib = devNickName(i).Split(CChar("+"))
-            dicNickName.Add(Clib(0), Clib(1))
+            pair = devNickName(i).Split(CChar("+"))
+            dicNickName.Add(pair(0), pair(1))
         Next
 
         Dim get_pair As DictionaryEntry
@@ -825,20 +825,20 @@ L0:
     ''' Returns 0 when the address has no saved calibration. The stored text is read with Val.
     ''' </summary>
     Private Function getCalibration(ByVal inDev As CDvice) As Double
-        Dim dicNickName As New System.Collections.Hashtable
-        Dim devNickName() As String
-        Dim Clib(3) As String
+        Dim dicCalibration As New System.Collections.Hashtable
+        Dim devCalibration() As String
+        Dim pair(3) As String
 
-        devNickName = My.Settings.CalibrationList.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
-        For i As Integer = 0 To devNickName.GetUpperBound(0)
-            Clib = devNickName(i).Split(CChar("+"))
-            dicNickName.Add(Clib(0), Clib(1))
+        devCalibration = My.Settings.CalibrationList.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+        For i As Integer = 0 To devCalibration.GetUpperBound(0)
+            pair = devCalibration(i).Split(CChar("+"))
+            dicCalibration.Add(pair(0), pair(1))
         Next
 
         Dim get_pair As DictionaryEntry
 
 
-        For Each get_pair In dicNickName
+        For Each get_pair In dicCalibration
             If get_pair.Key = inDev.DeviceAddress Then
                 Return Val(get_pair.Value)
             End If

@@ -26,7 +26,7 @@ Partial Public Class FormMain
 
     Dim ListNo As Long
     Dim sendMailCount As Integer = 0
-    Dim MailSueecss As Integer = 0
+    Dim MailSuccess As Integer = 0
     Dim readTimeCount As Integer = 1
 
 
@@ -46,7 +46,7 @@ Partial Public Class FormMain
     ''' fits is narrowed at compile time.
     ''' </summary>
     Dim usingIn As Byte = 0&
-    Public isColoseTime As Boolean = False
+    Public isTimerClosed As Boolean = False
 
     ''' <summary>
     ''' The field initializers above run before this body, so the counters and default values are

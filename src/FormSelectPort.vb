@@ -26,22 +26,22 @@ Public Class FormSelectPort
     Sub getAdapter()
         Dim adapters As Enumeration
         Dim isHasDS9097U As Boolean = False
-        Dim thevec As Vector = New Vector()
+        Dim adapterList As Vector = New Vector()
         Try
             adapters = OneWireAccessProvider.enumerateAllAdapters()
         Catch ex As Exception
             Exit Sub
         End Try
         While adapters.hasMoreElements '①先尝试遍历所有的一PortAdapter
-            Dim pcdrom As Object = adapters.nextElement()
-            If TypeOf pcdrom Is DSPortAdapter Then
+            Dim adapterItem As Object = adapters.nextElement()
+            If TypeOf adapterItem Is DSPortAdapter Then
                 '标识包含DS9907适配器
                 isHasDS9097U = True
             End If
-            thevec.addElement(pcdrom)
+            adapterList.addElement(adapterItem)
         End While
-        For i As Integer = 0 To thevec.size - 1 '②先尝试遍历DS9907
-            Dim portAdapter As DSPortAdapter = CType(thevec.elementAt(i), DSPortAdapter)
+        For i As Integer = 0 To adapterList.size - 1 '②先尝试遍历DS9907
+            Dim portAdapter As DSPortAdapter = CType(adapterList.elementAt(i), DSPortAdapter)
             Dim adapterName As String = portAdapter.getAdapterName()
             ' Only adapters named {DS9097U_DS9480} add their ports, and each match overwrites
             ' Adapter_Name, so the last one found is kept.

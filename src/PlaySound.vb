@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class PlaySound
 
-    Public Sub a(ByVal file As String)
+    Public Sub Play(ByVal file As String)
         Dim player As New System.Media.SoundPlayer(file)
         player.Play()
     End Sub

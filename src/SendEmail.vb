@@ -7,7 +7,7 @@ Public Class SendEmail
     ''' Sends one HTML mail through the account's server and credentials. Returns True once sent,
     ''' False when sending failed.
     ''' </summary>
-    Public Shared Function sendEmial(ByVal smtpServer As String, ByVal fromEmail As String, ByVal userName As String, ByVal password As String, ByVal subject As String, ByVal body As String, ByVal toEmail As String) As Boolean
+    Public Shared Function sendEmail(ByVal smtpServer As String, ByVal fromEmail As String, ByVal userName As String, ByVal password As String, ByVal subject As String, ByVal body As String, ByVal toEmail As String) As Boolean
         Try
             Using mail As New System.Net.Mail.MailMessage(fromEmail, toEmail, subject, body)
                 mail.IsBodyHtml = True
