@@ -106,11 +106,10 @@ Partial Public Class FormMain
                 ' Other device types are skipped and take no device number.
                 If TypeOf (owd) Is TemperatureContainer Then
                     tc = DirectCast(owd, TemperatureContainer)
-                    ' Both limits come from the same register snapshot. Index 1 feeds the upper
-                    ' limit and 0 the lower.
+                    ' Both limits come from the same register snapshot.
                     state = tc.readDevice()
-                    upperLimit = tc.getTemperatureAlarm(1, state)
-                    lowerLimit = tc.getTemperatureAlarm(0, state)
+                    upperLimit = tc.getTemperatureAlarm(TemperatureContainer.ALARM_HIGH, state)
+                    lowerLimit = tc.getTemperatureAlarm(TemperatureContainer.ALARM_LOW, state)
 
                     ' A false setting means Fahrenheit, so the limits are stored in the unit
                     ' chosen at search time.

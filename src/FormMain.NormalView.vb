@@ -162,11 +162,10 @@ Partial Public Class FormMain
                     If TypeOf owd Is TemperatureContainer Then
 
                         tc = CType(owd, TemperatureContainer)
-                        ' The state read here is reused for both alarm limits, with index 1 as the
-                        ' upper limit and 0 as the lower.
+                        ' The state read here is reused for both alarm limits.
                         state = tc.readDevice()
-                        temp_max = tc.getTemperatureAlarm(1, CType(state, SByte()))
-                        temp_min = tc.getTemperatureAlarm(0, CType(state, SByte()))
+                        temp_max = tc.getTemperatureAlarm(TemperatureContainer.ALARM_HIGH, CType(state, SByte()))
+                        temp_min = tc.getTemperatureAlarm(TemperatureContainer.ALARM_LOW, CType(state, SByte()))
 
                         ' Limits are converted before they are stored, so UpperLimit and
                         ' LowerLimit are in the unit shown to the user.
@@ -206,8 +205,8 @@ Partial Public Class FormMain
                             temp_max = 52
                             temp_min = 0
                             owd_18B20 = owd
-                            owd_18B20.setTemperatureAlarm(1, temp_max, CType(state, SByte()))
-                            owd_18B20.setTemperatureAlarm(0, temp_min, CType(state, SByte()))
+                            owd_18B20.setTemperatureAlarm(TemperatureContainer.ALARM_HIGH, temp_max, CType(state, SByte()))
+                            owd_18B20.setTemperatureAlarm(TemperatureContainer.ALARM_LOW, temp_min, CType(state, SByte()))
                             owd_18B20.writeDevice(CType(state, SByte()))
                             newDevice.UpperLimit = temp_max
                             newDevice.LowerLimit = temp_min

@@ -1,5 +1,6 @@
 Imports System.Threading
 Imports com.dalsemi.onewire
+Imports com.dalsemi.onewire.container
 
 
 Partial Public Class FormMain
@@ -155,10 +156,8 @@ L0:
                 ' rest of the device state in one writeDevice.
                 state = owd_18B20.readDevice()
 
-                ' In the 1-Wire container API, index 1 is the high alarm and index 0 the low
-                ' alarm.
-                owd_18B20.setTemperatureAlarm(1, IIf(Unit_COrF, Val(Me.txtUpper.Text), TempFtoC(Val(Me.txtUpper.Text))), state)
-                owd_18B20.setTemperatureAlarm(0, IIf(Unit_COrF, Val(Me.txtLower.Text), TempFtoC(Val(Me.txtLower.Text))), state)
+                owd_18B20.setTemperatureAlarm(TemperatureContainer.ALARM_HIGH, IIf(Unit_COrF, Val(Me.txtUpper.Text), TempFtoC(Val(Me.txtUpper.Text))), state)
+                owd_18B20.setTemperatureAlarm(TemperatureContainer.ALARM_LOW, IIf(Unit_COrF, Val(Me.txtLower.Text), TempFtoC(Val(Me.txtLower.Text))), state)
                 owd_18B20.writeDevice(state)
 
                 selectDevice.CalibrationTEMP = Me.txtCalibration.Text
