@@ -96,7 +96,6 @@ Partial Public Class FormMain
             turnNO = 0
             deviceNO = 0
             lastCurveNO = 0
-            Dim deviceCurveNO As Integer = 0
             Dim upperLimit As Double = 0
             Dim lowerLimit As Double = 0
 

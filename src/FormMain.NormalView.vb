@@ -171,8 +171,8 @@ Partial Public Class FormMain
                         ' LowerLimit are in the unit shown to the user.
                         If Not My.Settings.UnitCOrF Then
                             '华氏
-                            temp_max = Me.convertToFahrenheit(temp_max)
-                            temp_min = Me.convertToFahrenheit(temp_min)
+                            temp_max = convertToFahrenheit(temp_max)
+                            temp_min = convertToFahrenheit(temp_min)
                         End If
 
                         blnFind = False

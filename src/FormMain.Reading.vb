@@ -319,7 +319,7 @@ Partial Public Class FormMain
         End If
         ' ChartxA goes up once per tick across all sensors, so each series gets points only at the
         ' ticks on which its sensor was read.
-        AxTChartMain.Series(devMatch.CurveNOTemp).Add(ChartxA, devMatch.TEMP, FormatDateTime(Now, DateFormat.ShortDate).ToString + FormatDateTime(Now, DateFormat.LongTime).ToString)
+        AxTChartMain.Series(devMatch.CurveNOTemp).Add(ChartxA, devMatch.TEMP, FormatDateTime(Now, DateFormat.ShortDate) + FormatDateTime(Now, DateFormat.LongTime))
 
         '在listview上更新实时数值
         For Each item1 As ListViewItem In lvwMain.Items
@@ -444,7 +444,6 @@ Partial Public Class FormMain
                     If rabAlarming.Checked Then
                         If warningM = False And warningN = False Then
                             Dim item1 As ListViewItem
-                            item1 = New ListViewItem
                             If LvwMain.Items.Count > 0 Then
                                 For iRemove As Integer = 0 To LvwMain.Items.Count - 1
                                     item1 = LvwMain.Items(iRemove)

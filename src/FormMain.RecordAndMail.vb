@@ -400,7 +400,7 @@ Partial Public Class FormMain
         For i As Integer = 0 To arrDevice.Count - 1
             Dim dev As CDvice = arrDevice(i)
             Dim lvsi As New ListViewItem(dev.DeviceNO)
-            lvsi.SubItems.Add(CType(dev.DeviceAddress.ToString.Substring(2, 12), String))
+            lvsi.SubItems.Add(dev.DeviceAddress.Substring(2, 12))
             ' "00.00" pads to two integer digits: 5.3 shows as 05.30 and -3.2 as -03.20.
             lvsi.SubItems.Add(Format(dev.TEMP, "00.00"))
             lvsi.SubItems.Add(Format(dev.MaxTEMP, "00.00"))
@@ -411,9 +411,9 @@ Partial Public Class FormMain
             lvsi.SubItems.Add(dev.UpperLimit.ToString)
             lvsi.SubItems.Add(dev.LowerLimit.ToString)
             If dev.NickName Is Nothing Or dev.NickName = "" Then
-                lvsi.SubItems.Add(CType("", String))
+                lvsi.SubItems.Add("")
             Else
-                lvsi.SubItems.Add(dev.NickName.ToString)
+                lvsi.SubItems.Add(dev.NickName)
             End If
 
             ' Rows with AliveTime below -1 are drawn red, and every value column, nickname
@@ -440,7 +440,7 @@ Partial Public Class FormMain
         ' This row has twelve cells: index 9 is "-", 10 is empty and the nickname sits at 11,
         ' unlike the ten cells of updateLvwMainInfo.
         Dim lvsi As New ListViewItem(newDev.DeviceNO.ToString)
-        lvsi.SubItems.Add(CType(newDev.DeviceAddress.ToString, String))
+        lvsi.SubItems.Add(newDev.DeviceAddress)
         lvsi.SubItems.Add(newDev.TEMP.ToString)
         lvsi.SubItems.Add(newDev.MaxTEMP.ToString)
         lvsi.SubItems.Add(newDev.MinTEMP.ToString)

@@ -16,7 +16,7 @@ Public Class FormSelectPort
         For i As Integer = 0 To SerialPort.GetPortNames.Length
             Dim strPort As String
             Try
-                strPort = SerialPort.GetPortNames(i).ToString
+                strPort = SerialPort.GetPortNames(i)
                 cboPort.Items.Add(strPort)
             Catch ex As Exception
             End Try
