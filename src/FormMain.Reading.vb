@@ -336,7 +336,7 @@ Partial Public Class FormMain
                 item1.SubItems(4).Text = Format(devMatch.MinTEMP, "00.00")
                 item1.SubItems(5).Text = Format(devMatch.AvgTEMP, "00.00")
                 item1.BackColor = Color.LightBlue
-                Dim tempTemp As Double
+                Dim tempValue As Double
                 Dim upperValue As Double
                 Dim lowerValue As Double
 
@@ -344,15 +344,15 @@ Partial Public Class FormMain
                 Try
                     ' The values are parsed back from the text formatted above with the current
                     ' culture. If parsing fails, the row stays light blue.
-                    tempTemp = Convert.ToDouble(item1.SubItems(2).Text)
+                    tempValue = Convert.ToDouble(item1.SubItems(2).Text)
                     upperValue = Convert.ToDouble(item1.SubItems(7).Text)
                     lowerValue = Convert.ToDouble(item1.SubItems(8).Text)
                     ' The comparisons are strict, so a reading equal to a limit does not raise an
                     ' alarm.
-                    If tempTemp > upperValue Then
+                    If tempValue > upperValue Then
                         alarmFlag = True
                     End If
-                    If (tempTemp < lowerValue) Then
+                    If (tempValue < lowerValue) Then
                         alarmFlag = True
                     End If
 
@@ -456,13 +456,13 @@ Partial Public Class FormMain
 
                         End If
                         If warningM Or warningN Then
-                            Dim ex As Boolean = False
+                            Dim isListed As Boolean = False
                             For Each item2 As ListViewItem In lvwMain.Items
                                 If item2.SubItems(1).Text = dev.DeviceAddress.Substring(2, 12) Then
-                                    ex = True
+                                    isListed = True
                                 End If
                             Next
-                            If Not ex Then
+                            If Not isListed Then
                                 Dim lvwItems As New ListViewItem(CStr(dev.DeviceNO))
                                 lvwItems.SubItems.Add(dev.DeviceAddress.Substring(2, 12))
                                 lvwItems.SubItems.Add("-")
