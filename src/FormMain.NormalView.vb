@@ -261,7 +261,6 @@ Partial Public Class FormMain
         Next
     End Sub
 
-    Delegate Sub SetDeleg()
     ''' <summary>
     ''' Flips the flag and saves the setting; the chart's own 3D button has already switched the view.
     ''' </summary>
