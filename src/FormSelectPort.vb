@@ -54,7 +54,7 @@ Public Class FormSelectPort
                 End While
             End If
         Next
-        If My.Settings.Adapter_Port <> "" Then
+        If Me.cboPort.Items.Contains(My.Settings.Adapter_Port) Then
             Me.cboPort.SelectedItem = My.Settings.Adapter_Port
         End If
     End Sub

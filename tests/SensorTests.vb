@@ -10,6 +10,9 @@ Public Class SensorTests
         Dim offered As New List(Of String)
         Answer(Of FormSelectPort)(Sub(dialog)
                                       offered.AddRange(dialog.cboPort.Items.Cast(Of String)().Skip(1))
+                                      dialog.btnOK.PerformClick()
+                                      Assert.True(dialog.Visible)
+                                      Assert.Equal(0, dialog.cboPort.SelectedIndex)
                                       dialog.cboPort.SelectedIndex = dialog.cboPort.Items.Count - 1
                                       dialog.btnOK.PerformClick()
                                   End Sub)
